@@ -5,6 +5,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class error_invalidipaddress_aspx
         Inherits Global.error_invalidipaddress
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across all instances of this page type; the constructor fills them once, guarded
