@@ -10,8 +10,8 @@ Public Class error_invalidipaddress
             End If
 
             ' Query-string values are encoded so any markup in them shows as plain text.
-            Lower.Text = Server.HtmlEncode(Request.QueryString.Item("Lower"))
-            Upper.Text = Server.HtmlEncode(Request.QueryString.Item("Upper"))
+            Lower.Text = Server.HtmlEncode(Request.QueryString("Lower"))
+            Upper.Text = Server.HtmlEncode(Request.QueryString("Upper"))
 
         End If
 

@@ -54,8 +54,7 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control3() As HtmlTitle
-            Dim title As New HtmlTitle()
-            Return title
+            Return New HtmlTitle()
         End Function
 
         <DebuggerNonUserCode()>
@@ -185,11 +184,8 @@ Namespace ASP
             Dim errorImage As Image
             Dim codeBlock As Telerik.Web.UI.RadCodeBlock
             Dim parser As IParserAccessor
-            ' Unit is a value type, so a new 100 percent value is assigned to each dimension.
-            Dim size As New Unit(100.0R, UnitType.Percentage)
-            panel.Width = size
-            size = New Unit(100.0R, UnitType.Percentage)
-            panel.Height = size
+            panel.Width = Unit.Percentage(100)
+            panel.Height = Unit.Percentage(100)
             panel.CssClass = "mainPanel"
             parser = panel
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <div id=""innerPageContainer"" class=""innerPageContainer"" style=""overflow: visible;"">" & vbCrLf & "        <div id=""paddingContainer"" class=""paddingContainer"">" & vbCrLf & "         <div class=""title"">"))
